@@ -28,22 +28,24 @@ Public Class frmAircrafts
         Me.lvwAircrafts.Items.Clear()
 
         ' Anzeigen aller Aircraftdaten
-        For Each pobAircraft In Me.pobTraffic.Aircrafts
+        If Not IsNothing(Me.pobTraffic.Aircrafts) Then
+            For Each pobAircraft In Me.pobTraffic.Aircrafts
 
-            ' Increase counter
-            lCount = lCount + 1
+                ' Increase counter
+                lCount = lCount + 1
 
-            ' Set Progress
-            psp.Progress = CInt(lCount / Me.pobTraffic.Aircrafts.Length * 100)
+                ' Set Progress
+                psp.Progress = CInt(lCount / Me.pobTraffic.Aircrafts.Length * 100)
 
-            ' Item hinzufügen
-            Dim pobItem As ListViewItem = Me.lvwAircrafts.Items.Add(pobAircraft.Title.Replace("""", ""))
-            pobItem.SubItems.Add(pobAircraft.Speed)
+                ' Item hinzufügen
+                Dim pobItem As ListViewItem = Me.lvwAircrafts.Items.Add(pobAircraft.Title.Replace("""", ""))
+                pobItem.SubItems.Add(pobAircraft.Speed)
 
-            ' The list item holds the aircraft held by the traffic plan, so edit, delete and
-            ' export act on that instance.
-            pobItem.Tag = pobAircraft
-        Next
+                ' The list item holds the aircraft held by the traffic plan, so edit, delete and
+                ' export act on that instance.
+                pobItem.Tag = pobAircraft
+            Next
+        End If
 
         ' Close Progress Form
         psp.Close()

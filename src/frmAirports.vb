@@ -26,19 +26,21 @@ Public Class frmAirports
         ' duplicate rows.
         lvwAirports.Items.Clear()
 
-        For Each objAirport In pobTraffic.Airports
-            lngCount += 1
-            ' Percent done, e.g. the 50th of 200 airports gives 25.
-            objProgressDlg.Progress = CInt((lngCount / pobTraffic.Airports.Length) * 100)
-            objListviewItem = lvwAirports.Items.Add(objAirport.ICAOCode)
-            objListviewItem.SubItems.Add(objAirport.AirportName)
-            objListviewItem.SubItems.Add(objAirport.Latitude)
-            objListviewItem.SubItems.Add(objAirport.Longitude)
-            objListviewItem.SubItems.Add(CStr(objAirport.Elevation))
-            ' Tag keeps the airport so edit, delete and export can reach it without looking up its
-            ' code.
-            objListviewItem.Tag = objAirport
-        Next
+        If Not IsNothing(pobTraffic.Airports) Then
+            For Each objAirport In pobTraffic.Airports
+                lngCount += 1
+                ' Percent done, e.g. the 50th of 200 airports gives 25.
+                objProgressDlg.Progress = CInt((lngCount / pobTraffic.Airports.Length) * 100)
+                objListviewItem = lvwAirports.Items.Add(objAirport.ICAOCode)
+                objListviewItem.SubItems.Add(objAirport.AirportName)
+                objListviewItem.SubItems.Add(objAirport.Latitude)
+                objListviewItem.SubItems.Add(objAirport.Longitude)
+                objListviewItem.SubItems.Add(CStr(objAirport.Elevation))
+                ' Tag keeps the airport so edit, delete and export can reach it without looking up its
+                ' code.
+                objListviewItem.Tag = objAirport
+            Next
+        End If
 
         objProgressDlg.Close()
     End Sub

@@ -52,89 +52,91 @@ Public Class frmFlightPlans
         ' ----------------------------------------
         ' get all flight plans for current airport
         ' ----------------------------------------
-        For lFlight = 0 To Me.pobTraffic.FlightPlans.Length - 1
-            ' The percentage comes from the finished index, for example 5 of 20 plans gives 25.
-            ' The last plan shows (n-1)/n*100, not 100.
-            obProgress.Progress = CInt(lFlight / Me.pobTraffic.FlightPlans.Length * 100)
-            obFlightPlan = Me.pobTraffic.FlightPlans(lFlight)
-            Dim bInclude As Boolean = False
+        If Not IsNothing(Me.pobTraffic.FlightPlans) Then
+            For lFlight = 0 To Me.pobTraffic.FlightPlans.Length - 1
+                ' The percentage comes from the finished index, for example 5 of 20 plans gives 25.
+                ' The last plan shows (n-1)/n*100, not 100.
+                obProgress.Progress = CInt(lFlight / Me.pobTraffic.FlightPlans.Length * 100)
+                obFlightPlan = Me.pobTraffic.FlightPlans(lFlight)
+                Dim bInclude As Boolean = False
 
-            ' A plan is listed if any one of its legs lands at the selected airport, so the first
-            ' match is enough.
-            For Each obFlightPlanLeg In obFlightPlan.FlightLegs
-                ' --------------------------------
-                ' selected airport is destination
-                ' --------------------------------
-                If obFlightPlanLeg.DestinationAirport = Me.pobAirport.ICAOCode Then
-                    bInclude = True
-                    Exit For
-                End If
-            Next
-            ' -----------------------------------
-            ' take airport into flightplan view
-            ' -----------------------------------
-            If (bInclude) Then
-                Dim obAircraft As clsAircraft
-                ' --------------------------------
-                ' get aircraft from flight plan
-                ' --------------------------------
-                For Each obAircraft In Me.pobTraffic.Aircrafts
-                    If obFlightPlan.AircraftID = obAircraft.ID Then
+                ' A plan is listed if any one of its legs lands at the selected airport, so the first
+                ' match is enough.
+                For Each obFlightPlanLeg In obFlightPlan.FlightLegs
+                    ' --------------------------------
+                    ' selected airport is destination
+                    ' --------------------------------
+                    If obFlightPlanLeg.DestinationAirport = Me.pobAirport.ICAOCode Then
+                        bInclude = True
                         Exit For
                     End If
                 Next
-                ' --------------------------------
-                ' fill aircraft to view
-                ' --------------------------------
-                lvwFlight = lvwFlights.Items.Add(obAircraft.Title.Replace("""", ""))
-                ' --------------------------------
-                ' fill registration
-                ' --------------------------------
-                lvwFlight.SubItems.Add(obFlightPlan.AircraftRegistration)
-                ' --------------------------------
-                ' fill frequency
-                ' --------------------------------
-                lvwFlight.SubItems.Add(obFlightPlan.RepeatPeriod.ToString)
-                ' --------------------------------
-                ' fill rundreise
-                ' --------------------------------
-                Select Case Me.penView
-                    Case eView.ICAORoundtrip
-                        lvwFlight.SubItems.Add(obFlightPlan.FlightCruises)
-                    Case eView.StopDurations
-                        lvwFlight.SubItems.Add(obFlightPlan.TimeOfStops)
-                    ' The fourth column shows airport names instead of codes. The codes are split
-                    ' on "-".
-                    Case eView.AirportRoundtrip
-                        Dim asAirports() As String = obFlightPlan.FlightCruises.Split("-".ToCharArray)
-                        Dim lAirport As Integer = 0
-                        Dim sFormatedLine As String = ""
-                        For lAirport = 0 To asAirports.Length - 1
-                            ' Looks up each code in ICAOFileText and takes the text between the
-                            ' next "=" and the next "," as the airport name. For example
-                            ' "EDDF=Frankfurt / Main," gives "Frankfurt/Main". A code that is not
-                            ' found stays as the code.
-                            Dim lPos As Integer = Me.pobTraffic.ICAOFileText.IndexOf(asAirports(lAirport))
-                            If (lPos > -1) Then
-                                lPos = Me.pobTraffic.ICAOFileText.IndexOf("=", lPos)
-                                Dim lPos2 As Integer = Me.pobTraffic.ICAOFileText.IndexOf(",", lPos)
-                                asAirports(lAirport) = Me.pobTraffic.ICAOFileText.Substring(lPos + 1, lPos2 - (lPos + 1)).Replace(" / ", "/").Replace(" - ", "-")
-                            End If
-                            ' Every part gets a " - " prefix. Substring(3) below removes the first
-                            ' one, so "A", "B" becomes "A - B".
-                            sFormatedLine = sFormatedLine & " - " & asAirports(lAirport)
-                        Next
-                        ' --------------------------------
-                        ' finalize trips
-                        ' --------------------------------
-                        lvwFlight.SubItems.Add(sFormatedLine.Substring(3).Trim)
-                End Select
-                ' --------------------------------
-                ' set attached flight plan
-                ' --------------------------------
-                lvwFlight.Tag = obFlightPlan
-            End If
-        Next
+                ' -----------------------------------
+                ' take airport into flightplan view
+                ' -----------------------------------
+                If (bInclude) Then
+                    Dim obAircraft As clsAircraft
+                    ' --------------------------------
+                    ' get aircraft from flight plan
+                    ' --------------------------------
+                    For Each obAircraft In Me.pobTraffic.Aircrafts
+                        If obFlightPlan.AircraftID = obAircraft.ID Then
+                            Exit For
+                        End If
+                    Next
+                    ' --------------------------------
+                    ' fill aircraft to view
+                    ' --------------------------------
+                    lvwFlight = lvwFlights.Items.Add(obAircraft.Title.Replace("""", ""))
+                    ' --------------------------------
+                    ' fill registration
+                    ' --------------------------------
+                    lvwFlight.SubItems.Add(obFlightPlan.AircraftRegistration)
+                    ' --------------------------------
+                    ' fill frequency
+                    ' --------------------------------
+                    lvwFlight.SubItems.Add(obFlightPlan.RepeatPeriod.ToString)
+                    ' --------------------------------
+                    ' fill rundreise
+                    ' --------------------------------
+                    Select Case Me.penView
+                        Case eView.ICAORoundtrip
+                            lvwFlight.SubItems.Add(obFlightPlan.FlightCruises)
+                        Case eView.StopDurations
+                            lvwFlight.SubItems.Add(obFlightPlan.TimeOfStops)
+                        ' The fourth column shows airport names instead of codes. The codes are split
+                        ' on "-".
+                        Case eView.AirportRoundtrip
+                            Dim asAirports() As String = obFlightPlan.FlightCruises.Split("-".ToCharArray)
+                            Dim lAirport As Integer = 0
+                            Dim sFormatedLine As String = ""
+                            For lAirport = 0 To asAirports.Length - 1
+                                ' Looks up each code in ICAOFileText and takes the text between the
+                                ' next "=" and the next "," as the airport name. For example
+                                ' "EDDF=Frankfurt / Main," gives "Frankfurt/Main". A code that is not
+                                ' found stays as the code.
+                                Dim lPos As Integer = Me.pobTraffic.ICAOFileText.IndexOf(asAirports(lAirport))
+                                If (lPos > -1) Then
+                                    lPos = Me.pobTraffic.ICAOFileText.IndexOf("=", lPos)
+                                    Dim lPos2 As Integer = Me.pobTraffic.ICAOFileText.IndexOf(",", lPos)
+                                    asAirports(lAirport) = Me.pobTraffic.ICAOFileText.Substring(lPos + 1, lPos2 - (lPos + 1)).Replace(" / ", "/").Replace(" - ", "-")
+                                End If
+                                ' Every part gets a " - " prefix. Substring(3) below removes the first
+                                ' one, so "A", "B" becomes "A - B".
+                                sFormatedLine = sFormatedLine & " - " & asAirports(lAirport)
+                            Next
+                            ' --------------------------------
+                            ' finalize trips
+                            ' --------------------------------
+                            lvwFlight.SubItems.Add(sFormatedLine.Substring(3).Trim)
+                    End Select
+                    ' --------------------------------
+                    ' set attached flight plan
+                    ' --------------------------------
+                    lvwFlight.Tag = obFlightPlan
+                End If
+            Next
+        End If
         obProgress.Close()
     End Sub
 

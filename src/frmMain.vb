@@ -48,7 +48,7 @@ Public Class frmMain
                           False)
             ' If the registry key is missing, pobKey is Nothing and the call throws; the same
             ' Catch reports it as a missing path.
-            If Not System.IO.Directory.Exists(CType(pobKey.GetValue("Exe Path"), String)) Then _
+            If Not System.IO.Directory.Exists(CType(pobKey.GetValue("EXE Path"), String)) Then _
                Throw New System.IO.DirectoryNotFoundException
         Catch
             MsgBox("Flight Simulator Path not found!" & vbCrLf & _
@@ -82,7 +82,7 @@ Public Class frmMain
         Application.DoEvents()
 
         StatusBar1.Text = "Load Database to memory. This can take some time."
-        pobTraffic = New clsTraffic
+        pobTraffic = New clsTraffic("Airports.txt", "Aircrafts.txt", "FlightPlans.txt")
         StatusBar1.Text = ""
 
         ' The freshly loaded data matches the database, so nothing is pending.

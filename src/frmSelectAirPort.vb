@@ -32,18 +32,20 @@ Public Class frmSelectAirPort
         lvwAirports.Items.Clear()
         laAirps = pobTraffic.Airports
 
-        For Each loApt In laAirps
-            lnCount = lnCount + 1
-            ' Division here is floating-point, e.g. row 50 of 200 gives 25. An empty list never
-            ' enters the loop, so there is no division by zero.
-            obProgress.Progress = (lnCount / pobTraffic.Airports.Length) * 100
-            lvw = Me.lvwAirports.Items.Add(loApt.ICAOCode)
-            lvw.SubItems.Add(UCase(loApt.AirportName))
-            lvw.SubItems.Add(loApt.Latitude)
-            lvw.SubItems.Add(loApt.Longitude)
-            lvw.SubItems.Add(CStr(loApt.Elevation))
-            lvw.Tag = loApt
-        Next loApt
+        If Not IsNothing(laAirps) Then
+            For Each loApt In laAirps
+                lnCount = lnCount + 1
+                ' Division here is floating-point, e.g. row 50 of 200 gives 25. The loop is skipped
+                ' when there are no airports, so there is no division by zero.
+                obProgress.Progress = (lnCount / pobTraffic.Airports.Length) * 100
+                lvw = Me.lvwAirports.Items.Add(loApt.ICAOCode)
+                lvw.SubItems.Add(UCase(loApt.AirportName))
+                lvw.SubItems.Add(loApt.Latitude)
+                lvw.SubItems.Add(loApt.Longitude)
+                lvw.SubItems.Add(CStr(loApt.Elevation))
+                lvw.Tag = loApt
+            Next loApt
+        End If
         obProgress.Close()
         ' Nothing is focused after filling, so this starts with OK disabled.
         lvwAirports_SelectedIndexChanged(sender, e)

@@ -1,0 +1,39 @@
+' Stand-in for SimpleMessageDialog of the maker's library MiveVia.Dialogs, which is not to be had.
+''' <summary>
+''' A small window that shows a message while the caller works. It shows itself when created and
+''' repaints at once, since callers update it inside loops without a message pump.
+''' </summary>
+Public Class SimpleMessageDialog
+    Inherits Form
+
+    Private lblMessage As New Label()
+
+    Public Sub New(ByVal message As String, ByVal title As String)
+        MyBase.New()
+        MyBase.Text = title
+        FormBorderStyle = FormBorderStyle.FixedDialog
+        StartPosition = FormStartPosition.CenterScreen
+        ClientSize = New Size(320, 70)
+        ControlBox = False
+        ShowInTaskbar = False
+        lblMessage.Dock = DockStyle.Fill
+        lblMessage.TextAlign = ContentAlignment.MiddleCenter
+        Controls.Add(lblMessage)
+        Me.Text = message
+        Show()
+        Refresh()
+    End Sub
+
+    ''' <summary>
+    ''' The message shown in the window; the title stays as given.
+    ''' </summary>
+    Public Shadows Property Text() As String
+        Get
+            Return lblMessage.Text
+        End Get
+        Set(ByVal Value As String)
+            lblMessage.Text = Value
+            Refresh()
+        End Set
+    End Property
+End Class

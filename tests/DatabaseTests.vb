@@ -1,0 +1,68 @@
+''' <summary>
+''' Decompile, Compile and the flight-time calculation, run through the stand-in tools as the
+''' program runs them.
+''' </summary>
+Public Class DatabaseTests
+    Implements IDisposable
+
+    Private ReadOnly Simulator As String = TestSimulator.Prepare()
+    Private ReadOnly Main As New frmMain()
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Main.Dispose()
+    End Sub
+
+    Private Function TrafficBgl() As String
+        Return Path.Combine(Simulator, "SCENEDB", "atc", "scenery", "traffic.bgl")
+    End Function
+
+    <Fact>
+    Public Sub DecompileLoadsTheDatabaseAndOffersTheEditMenu()
+        Main.MenuItem3.PerformClick()
+
+        Assert.True(Main.MenuItem7.Visible)
+        Assert.True(Main.MenuItem4.Enabled)
+        Dim traffic As clsTraffic = TestSimulator.TrafficOf(Main)
+        Assert.Equal(6, traffic.Airports.Length)
+        Assert.Equal("Seattle-Tacoma Intl, Seattle WA", Array.Find(traffic.Airports, Function(a) a.ICAOCode = "KSEA").AirportName)
+        Assert.Equal(3, traffic.Aircrafts.Length)
+        Assert.Equal(4, traffic.FlightPlans.Length)
+        Assert.Equal("KSEA-KSFO-KSEA", traffic.FlightPlans(0).FlightCruises)
+    End Sub
+
+    <Fact>
+    Public Sub CompileWritesTheChangesAndWorksOutTheArrivals()
+        Main.MenuItem3.PerformClick()
+        Dim traffic As clsTraffic = TestSimulator.TrafficOf(Main)
+        ReDim Preserve traffic.Aircrafts(3)
+        traffic.Aircrafts(3) = New clsAircraft("AC#4,300,""Fokker 50""")
+        traffic.FlightPlans(0).FlightLegs(0).DepartureTime = TimeValue("08:00")
+
+        Main.MenuItem4.PerformClick()
+        Assert.Contains("AC#4,300,""Fokker 50""", File.ReadAllLines(TrafficBgl()))
+        Main.MenuItem3.PerformClick()
+
+        traffic = TestSimulator.TrafficOf(Main)
+        Assert.Equal("Fokker 50", traffic.Aircrafts(3).Title.Replace("""", ""))
+        ' KSEA to KSFO, about 590 nm, at 460 knots: 1 hour 17 minutes.
+        Assert.Equal(TimeValue("09:17"), traffic.FlightPlans(0).FlightLegs(0).ArrivalTime)
+    End Sub
+
+    <Fact>
+    Public Sub FlightPlanShowsTheArrivalsAndRestoresTheDatabase()
+        Main.MenuItem3.PerformClick()
+        Dim bgl() As Byte = File.ReadAllBytes(TrafficBgl())
+        Dim plans() As Byte = File.ReadAllBytes(Path.Combine(TestSimulator.ProgramFolder, "FlightPlans.txt"))
+
+        Dim editor As New frmFlightPlan(TestSimulator.TrafficOf(Main))
+        editor.FlightPlan = New clsFlightPlan( _
+            "AC#3,N999,100%,WEEK,VFR,2/09:00:00,2/09:00:00,65,R,1,KGEG,6/23:00:00,6/23:00:00,65,R,2,KBFI")
+
+        Assert.Equal("2/" & LongTime("10:37"), editor.lvwFlights.Items(0).SubItems(1).Text)
+        Assert.Equal("0/" & LongTime("00:37"), editor.lvwFlights.Items(1).SubItems(1).Text)
+        Assert.True(editor.cmdSave.Enabled)
+        Assert.Equal(bgl, File.ReadAllBytes(TrafficBgl()))
+        Assert.Equal(plans, File.ReadAllBytes(Path.Combine(TestSimulator.ProgramFolder, "FlightPlans.txt")))
+        editor.Dispose()
+    End Sub
+End Class

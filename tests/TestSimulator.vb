@@ -1,0 +1,61 @@
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' What the program finds on a user's machine: a fresh copy of stubs/FS2002 as the simulator
+''' folder, named by the registry value "EXE Path", and the program's folder, where the console
+''' runner stands as the executable, as the current folder with no text files in it yet.
+''' </summary>
+Module TestSimulator
+    Public ReadOnly ProgramFolder As String = Path.GetDirectoryName(Application.ExecutablePath)
+    Public ReadOnly RepositoryFolder As String = Path.GetFullPath(Path.Combine(ProgramFolder, "..", "..", "..", ".."))
+    Public ReadOnly WorkFolder As String = Path.Combine(Path.GetTempPath(), "mivevia-tests")
+
+    Public Function Prepare() As String
+        Environment.SetEnvironmentVariable("MONO_REGISTRY_PATH", Path.Combine(WorkFolder, "registry"))
+        Dim simulator As String = Path.Combine(WorkFolder, "FS2002")
+        If Directory.Exists(simulator) Then Directory.Delete(simulator, True)
+        FileIO.FileSystem.CopyDirectory(Path.Combine(RepositoryFolder, "stubs", "FS2002"), simulator)
+        Dim key As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.LocalMachine.CreateSubKey( _
+            "SOFTWARE\Microsoft\Microsoft Games\Flight Simulator\8.0")
+        key.SetValue("EXE Path", simulator)
+        key.Flush()
+        key.Close()
+        For Each name As String In {"Airports.txt", "Aircrafts.txt", "FlightPlans.txt"}
+            File.Delete(Path.Combine(ProgramFolder, name))
+        Next
+        ChDir(ProgramFolder)
+        Return simulator
+    End Function
+
+    ''' <summary>
+    ''' The traffic that frmMain holds after Decompile.
+    ''' </summary>
+    Public Function TrafficOf(ByVal main As frmMain) As clsTraffic
+        Return CType(GetType(frmMain).GetField("pobTraffic", Reflection.BindingFlags.NonPublic Or _
+            Reflection.BindingFlags.Instance).GetValue(main), clsTraffic)
+    End Function
+
+    ''' <summary>
+    ''' Acts in the next modal window of type T once its message loop idles, as a user would.
+    ''' </summary>
+    Public Sub WhenShown(Of T As Form)(ByVal action As Action(Of T))
+        Dim handler As EventHandler = Nothing
+        handler = Sub(sender, e)
+                      For Each form As Form In Application.OpenForms
+                          If TypeOf form Is T AndAlso form.Visible Then
+                              RemoveHandler Application.Idle, handler
+                              action(DirectCast(form, T))
+                              Return
+                          End If
+                      Next
+                  End Sub
+        AddHandler Application.Idle, handler
+    End Sub
+
+    ''' <summary>
+    ''' A time as the program writes it in the current culture.
+    ''' </summary>
+    Public Function LongTime(ByVal time As String) As String
+        Return TimeValue(time).ToLongTimeString()
+    End Function
+End Module
