@@ -5,7 +5,7 @@
 set -e
 root="$(cd "$(dirname "$0")/.." && pwd)"
 export MIVEVIA_RUN="${MIVEVIA_RUN:-$root/run}"
-dotnet build "$root/src" -c Release --nologo -v q
+dotnet build "$root/src" -c Release --nologo -v q -clp:ErrorsOnly
 if [ ! -d "$MIVEVIA_RUN/FS2002" ]; then
     mkdir -p "$MIVEVIA_RUN"
     cp -r "$root/stubs/FS2002" "$MIVEVIA_RUN/FS2002"

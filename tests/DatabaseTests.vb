@@ -17,6 +17,35 @@ Public Class DatabaseTests
     End Function
 
     <Fact>
+    Public Sub StartShowsTheInfoBoxAndFindsTheSimulator()
+        ' Every window that opens over the main one is noted and closed, so that a message box
+        ' fails the test instead of waiting for a user.
+        Dim shown As New List(Of String)
+        Dim answer As EventHandler = Sub(sender, e)
+                                         For Each box As Form In Application.OpenForms
+                                             If box IsNot Main AndAlso box.Visible Then
+                                                 shown.Add(box.GetType().Name & ": " & String.Join(" ", _
+                                                     box.Controls.Cast(Of Control).Select(Function(c) c.Text)))
+                                                 box.Close()
+                                                 Exit For
+                                             End If
+                                         Next
+                                     End Sub
+        AddHandler Application.Idle, answer
+        Try
+            Main.Show()
+        Finally
+            RemoveHandler Application.Idle, answer
+        End Try
+
+        Assert.StartsWith("frmInfo: ", Assert.Single(shown))
+        Assert.Contains("Enjoy TrafficPlaner!", shown(0))
+        Assert.True(Main.Visible)
+        Assert.False(Main.MenuItem7.Visible)
+        Assert.False(Main.MenuItem4.Enabled)
+    End Sub
+
+    <Fact>
     Public Sub DecompileLoadsTheDatabaseAndOffersTheEditMenu()
         Main.MenuItem3.PerformClick()
 

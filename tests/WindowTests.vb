@@ -67,6 +67,37 @@ Public Class WindowTests
     End Sub
 
     <Fact>
+    Public Sub RenameAndDeleteActOnTheSelectedPlans()
+        Dim list As New frmFlightPlans(Traffic, Array.Find(Traffic.Airports, Function(a) a.ICAOCode = "KSEA"))
+        list.Show()
+        list.lvwFlights.Items(0).Selected = True
+        TestSimulator.WhenShown(Of frmNameAirports)(Sub(dialog)
+                                                       dialog.txtSource.Text = "KSFO"
+                                                       dialog.txtDestination.Text = "KLAX"
+                                                       dialog.cmdName.PerformClick()
+                                                   End Sub)
+        list.MenuItem14.PerformClick()
+        Assert.Equal("KSEA-KLAX-KSEA", Traffic.FlightPlans(0).FlightCruises)
+        Assert.Equal("KSFO-KLAX-KSEA-KSFO", Traffic.FlightPlans(2).FlightCruises)
+
+        list.lvwFlights.Items(0).Selected = True
+        list.MenuItem1.PerformClick()
+        Assert.Equal(3, Traffic.FlightPlans.Length)
+        Assert.Equal(2, list.lvwFlights.Items.Count)
+        list.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub ArrivalsAndDeparturesRepeatThroughTheDay()
+        Dim times As New frmArrivalsDepartures(Traffic, Array.Find(Traffic.Airports, Function(a) a.ICAOCode = "KPDX"))
+        Assert.Equal({LongTime("01:27") & " Arrival KSEA", LongTime("05:00") & " Departure KSEA", _
+                      LongTime("13:27") & " Arrival KSEA", LongTime("17:00") & " Departure KSEA"}, _
+                     times.lvwArrDep.Items.Cast(Of ListViewItem).Select(Function(item) item.Text & " " & _
+                         item.SubItems(1).Text & " " & item.SubItems(3).Text).ToArray())
+        times.Dispose()
+    End Sub
+
+    <Fact>
     Public Sub AnEmptyFlightPlanListOpens()
         Traffic.FlightPlans = Nothing
         Dim list As New frmFlightPlans(Traffic, Traffic.Airports(0))

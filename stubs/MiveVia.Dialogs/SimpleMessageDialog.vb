@@ -1,7 +1,8 @@
 ' Stand-in for SimpleMessageDialog of the maker's library MiveVia.Dialogs, which is not to be had.
 ''' <summary>
 ''' A small window that shows a message while the caller works. It shows itself when created and
-''' repaints at once, since callers update it inside loops without a message pump.
+''' lets the pending window messages through on each change, so that it paints although callers
+''' update it inside loops without a message pump.
 ''' </summary>
 Public Class SimpleMessageDialog
     Inherits Form
@@ -21,7 +22,7 @@ Public Class SimpleMessageDialog
         Controls.Add(lblMessage)
         Me.Text = message
         Show()
-        Refresh()
+        Application.DoEvents()
     End Sub
 
     ''' <summary>
@@ -33,7 +34,7 @@ Public Class SimpleMessageDialog
         End Get
         Set(ByVal Value As String)
             lblMessage.Text = Value
-            Refresh()
+            Application.DoEvents()
         End Set
     End Property
 End Class

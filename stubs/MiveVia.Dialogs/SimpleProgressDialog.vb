@@ -1,29 +1,18 @@
 ' Stand-in for SimpleProgressDialog of the maker's library MiveVia.Dialogs, which is not to be had.
 ''' <summary>
-''' A small window with a message and a progress bar. It shows itself when created and repaints
-''' on each update, since callers update it inside loops without a message pump.
+''' The message window with a progress bar below the message, painted on each update like the
+''' message.
 ''' </summary>
 Public Class SimpleProgressDialog
-    Inherits Form
+    Inherits SimpleMessageDialog
 
     Private barProgress As New ProgressBar()
 
     Public Sub New(ByVal message As String, ByVal title As String)
-        MyBase.New()
-        Text = title
-        FormBorderStyle = FormBorderStyle.FixedDialog
-        StartPosition = FormStartPosition.CenterScreen
-        ClientSize = New Size(320, 80)
-        ControlBox = False
-        ShowInTaskbar = False
-        Dim lblMessage As New Label()
-        lblMessage.Text = message
-        lblMessage.SetBounds(10, 10, 300, 30)
-        barProgress.SetBounds(10, 45, 300, 20)
-        Controls.Add(lblMessage)
+        MyBase.New(message, title)
+        barProgress.Dock = DockStyle.Bottom
         Controls.Add(barProgress)
-        Show()
-        Refresh()
+        Application.DoEvents()
     End Sub
 
     ''' <summary>
@@ -35,7 +24,7 @@ Public Class SimpleProgressDialog
         End Get
         Set(ByVal Value As Integer)
             barProgress.Value = Value
-            Refresh()
+            Application.DoEvents()
         End Set
     End Property
 End Class
