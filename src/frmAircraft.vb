@@ -36,7 +36,7 @@ Public Class frmAircraft
         Set(ByVal Value As clsAircraft)
             ' The value must not be Nothing.
             pobAircraft = Value
-            txtTitle.Text = pobAircraft.Title
+            txtTitle.Text = pobAircraft.Title.Replace("""", "")
             txtSpeed.Text = CStr(pobAircraft.Speed)
         End Set
     End Property

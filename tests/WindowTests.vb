@@ -55,6 +55,22 @@ Public Class WindowTests
     End Sub
 
     <Fact>
+    Public Sub OpenAircraftSavesTheTitleInOnePairOfQuotes()
+        Dim list As New frmAircrafts(Traffic)
+        list.Show()
+        list.lvwAircrafts.FocusedItem = list.lvwAircrafts.Items.Cast(Of ListViewItem).First(Function(item) item.Text = "Cessna Skyhawk 172SP")
+        TestSimulator.WhenShown(Of frmAircraft)(Sub(dialog)
+                                                    dialog.txtSpeed.Text = "125"
+                                                    dialog.cmdSave.PerformClick()
+                                                End Sub)
+        list.cmdEdit.PerformClick()
+
+        Assert.Equal("""Cessna Skyhawk 172SP""", Traffic.Aircrafts(2).Title)
+        Assert.Equal(125, Traffic.Aircrafts(2).Speed)
+        list.Dispose()
+    End Sub
+
+    <Fact>
     Public Sub FlightPlansListThePlansLandingThereInEachView()
         Dim list As New frmFlightPlans(Traffic, Array.Find(Traffic.Airports, Function(a) a.ICAOCode = "KPDX"))
         list.Show()
