@@ -78,6 +78,27 @@ Public Class DatabaseTests
     End Sub
 
     <Fact>
+    Public Sub EndAsksToCompileTheChangesFirst()
+        TestSimulator.Press("OK")
+        Main.Show()
+        Main.MenuItem3.PerformClick()
+        Dim bgl() As Byte = File.ReadAllBytes(TrafficBgl())
+        TestSimulator.WhenShown(Of frmAircrafts)(Sub(list) list.cmdClose.PerformClick())
+        Main.MenuItem9.PerformClick()
+        TestSimulator.TrafficOf(Main).Aircrafts(2).Speed = 125
+
+        TestSimulator.Press("Cancel")
+        Main.MenuItem6.PerformClick()
+        Assert.True(Main.Visible)
+        Assert.Equal(bgl, File.ReadAllBytes(TrafficBgl()))
+
+        TestSimulator.Press("Yes")
+        Main.MenuItem6.PerformClick()
+        Assert.True(Main.IsDisposed)
+        Assert.Contains("AC#3,125,""Cessna Skyhawk 172SP""", File.ReadAllLines(TrafficBgl()))
+    End Sub
+
+    <Fact>
     Public Sub FlightPlanShowsTheArrivalsAndRestoresTheDatabase()
         Main.MenuItem3.PerformClick()
         Dim bgl() As Byte = File.ReadAllBytes(TrafficBgl())

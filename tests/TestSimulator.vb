@@ -53,6 +53,28 @@ Module TestSimulator
     End Sub
 
     ''' <summary>
+    ''' Presses the button with this text in the next window that shows one, once its message loop
+    ''' idles, as a user would; what is typed goes first into the window's text box, as the file
+    ''' name of Mono's file dialogs.
+    ''' </summary>
+    Public Sub Press(ByVal button As String, Optional ByVal typed As String = Nothing)
+        Dim handler As EventHandler = Nothing
+        handler = Sub(sender, e)
+                      For Each form As Form In Application.OpenForms
+                          Dim found As Button = form.Controls.OfType(Of Button).FirstOrDefault(Function(b) b.Text = button)
+                          If form.Visible AndAlso found IsNot Nothing Then
+                              RemoveHandler Application.Idle, handler
+                              If typed IsNot Nothing Then form.Controls.OfType(Of ComboBox).First( _
+                                  Function(box) box.DropDownStyle = ComboBoxStyle.DropDown).Text = typed
+                              found.PerformClick()
+                              Return
+                          End If
+                      Next
+                  End Sub
+        AddHandler Application.Idle, handler
+    End Sub
+
+    ''' <summary>
     ''' A time as the program writes it in the current culture.
     ''' </summary>
     Public Function LongTime(ByVal time As String) As String

@@ -71,6 +71,17 @@ Public Class WindowTests
     End Sub
 
     <Fact>
+    Public Sub ImportAppendsEachLineOfTheChosenFile()
+        Dim import As String = Path.Combine(TestSimulator.WorkFolder, "Import.txt")
+        File.WriteAllLines(import, {"AC#7,270,""Fokker 50""", "AC#8,420,""Airbus A320"""})
+        TestSimulator.Press("Open", import)
+        Main.MenuItem13.PerformClick()
+
+        Assert.Equal({"AC#1", "AC#2", "AC#3", "AC#7", "AC#8"}, Traffic.Aircrafts.Select(Function(a) a.ID).ToArray())
+        Assert.Equal("""Airbus A320""", Traffic.Aircrafts(4).Title)
+    End Sub
+
+    <Fact>
     Public Sub FlightPlansListThePlansLandingThereInEachView()
         Dim list As New frmFlightPlans(Traffic, Array.Find(Traffic.Airports, Function(a) a.ICAOCode = "KPDX"))
         list.Show()
