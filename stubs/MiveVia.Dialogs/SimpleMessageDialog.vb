@@ -8,6 +8,7 @@ Public Class SimpleMessageDialog
     Inherits Form
 
     Private lblMessage As New Label()
+    Private pfrmActive As Form = Form.ActiveForm
 
     Public Sub New(ByVal message As String, ByVal title As String)
         MyBase.New()
@@ -37,4 +38,15 @@ Public Class SimpleMessageDialog
             Application.DoEvents()
         End Set
     End Property
+
+    ''' <summary>
+    ''' Closes the window every time and gives the keyboard back to the window that was active when
+    ''' it showed itself. Mono's Form.Close leaves it open while another, modal window is active, as
+    ''' the lists are when they reload, so it is disposed, as Close disposes a window that is not
+    ''' modal; Mono's Show took the focus, and nothing gives it back when the window goes.
+    ''' </summary>
+    Public Shadows Sub Close()
+        Dispose()
+        If pfrmActive IsNot Nothing AndAlso Not pfrmActive.IsDisposed Then pfrmActive.Focus()
+    End Sub
 End Class
