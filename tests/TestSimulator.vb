@@ -39,17 +39,7 @@ Module TestSimulator
     ''' Acts in the next modal window of type T once its message loop idles, as a user would.
     ''' </summary>
     Public Sub WhenShown(Of T As Form)(ByVal action As Action(Of T))
-        Dim handler As EventHandler = Nothing
-        handler = Sub(sender, e)
-                      For Each form As Form In Application.OpenForms
-                          If TypeOf form Is T AndAlso form.Visible Then
-                              RemoveHandler Application.Idle, handler
-                              action(DirectCast(form, T))
-                              Return
-                          End If
-                      Next
-                  End Sub
-        AddHandler Application.Idle, handler
+        WhenShown(Function(form) TypeOf form Is T, Sub(form) action(DirectCast(form, T)))
     End Sub
 
     ''' <summary>
@@ -58,15 +48,21 @@ Module TestSimulator
     ''' name of Mono's file dialogs.
     ''' </summary>
     Public Sub Press(ByVal button As String, Optional ByVal typed As String = Nothing)
+        WhenShown(Function(form) form.Controls.OfType(Of Button).Any(Function(b) b.Text = button), _
+                  Sub(form)
+                      If typed IsNot Nothing Then form.Controls.OfType(Of ComboBox).First( _
+                          Function(box) box.DropDownStyle = ComboBoxStyle.DropDown).Text = typed
+                      form.Controls.OfType(Of Button).First(Function(b) b.Text = button).PerformClick()
+                  End Sub)
+    End Sub
+
+    Private Sub WhenShown(ByVal fits As Func(Of Form, Boolean), ByVal action As Action(Of Form))
         Dim handler As EventHandler = Nothing
         handler = Sub(sender, e)
                       For Each form As Form In Application.OpenForms
-                          Dim found As Button = form.Controls.OfType(Of Button).FirstOrDefault(Function(b) b.Text = button)
-                          If form.Visible AndAlso found IsNot Nothing Then
+                          If form.Visible AndAlso fits(form) Then
                               RemoveHandler Application.Idle, handler
-                              If typed IsNot Nothing Then form.Controls.OfType(Of ComboBox).First( _
-                                  Function(box) box.DropDownStyle = ComboBoxStyle.DropDown).Text = typed
-                              found.PerformClick()
+                              action(form)
                               Return
                           End If
                       Next
