@@ -66,9 +66,10 @@ Public Class clsAirport
         End If
         If inPos > -1 Then
             ' The name is the text after the first "=" that follows the match, up to the next
-            ' CrLf.
+            ' CrLf or the end of the text.
             inPos = ptxICAOFileText.IndexOf("=", inPos)
             Dim inNxtLn As Integer = ptxICAOFileText.IndexOf(ControlChars.CrLf, inPos)
+            If inNxtLn < 0 Then inNxtLn = ptxICAOFileText.Length
             ptxAirport = ptxICAOFileText.Substring(inPos + 1, inNxtLn - (inPos + 1))
             ' The next lookup starts at the end of this entry's line.
             inStartPos = inNxtLn
@@ -98,6 +99,7 @@ Public Class clsAirport
             If inPos > -1 Then
                 inPos = ptxICAOFileText.IndexOf("=", inPos)
                 Dim inNxtLn As Integer = ptxICAOFileText.IndexOf(ControlChars.CrLf, inPos)
+                If inNxtLn < 0 Then inNxtLn = ptxICAOFileText.Length
                 ptxAirport = ptxICAOFileText.Substring(inPos + 1, inNxtLn - (inPos + 1))
             Else
                 ptxAirport = ptxICAOCode

@@ -263,13 +263,13 @@ Public Class clsFlightPlan
                 For intCount As Integer = inPos To pcoLegs.GetUpperBound(0) - 1
                     pcoLegs(intCount) = pcoLegs(intCount + 1)
                 Next
-            End If
-            ' Removing the only leg leaves pcoLegs as Nothing, which FlightCruises and TimeOfStops
-            ' treat as having no legs.
-            If pcoLegs.GetUpperBound(0) = 0 Then
-                pcoLegs = Nothing
-            Else
-                ReDim Preserve pcoLegs(pcoLegs.GetUpperBound(0) - 1)
+                ' Removing the only leg leaves pcoLegs as Nothing, which FlightCruises and
+                ' TimeOfStops treat as having no legs.
+                If pcoLegs.GetUpperBound(0) = 0 Then
+                    pcoLegs = Nothing
+                Else
+                    ReDim Preserve pcoLegs(pcoLegs.GetUpperBound(0) - 1)
+                End If
             End If
         End If
     End Sub

@@ -136,13 +136,13 @@ Public Class clsTraffic
                 For I = I To pcoFlightPlans.GetUpperBound(0) - 1
                     pcoFlightPlans(I) = pcoFlightPlans(I + 1)
                 Next
-            End If
-            ' A one-element array has no smaller ReDim form, so the field is set to Nothing
-            ' instead.
-            If pcoFlightPlans.GetUpperBound(0) = 0 Then
-                pcoFlightPlans = Nothing
-            Else
-                ReDim Preserve pcoFlightPlans(pcoFlightPlans.GetUpperBound(0) - 1)
+                ' A one-element array has no smaller ReDim form, so the field is set to Nothing
+                ' instead.
+                If pcoFlightPlans.GetUpperBound(0) = 0 Then
+                    pcoFlightPlans = Nothing
+                Else
+                    ReDim Preserve pcoFlightPlans(pcoFlightPlans.GetUpperBound(0) - 1)
+                End If
             End If
         End If
     End Sub

@@ -44,15 +44,15 @@ Public Class frmAirport
             Dim intIdx As Integer = pobAirport.Latitude.IndexOf("*")
             ' Expects the text written by Save: hemisphere letter, degrees, "*", minutes, ".",
             ' then a two-digit part and "'". For "N47* 27.12'" the "*" is at 3, giving "47", the
-            ' "." at 7 gives "27" after trimming, and the "'" at 10 gives "12".
+            ' last "." at 7 gives "27" after trimming, and the "'" at 10 gives "12".
             txtLatitude1.Text = pobAirport.Latitude.Substring(1, intIdx - 1)
-            Dim intIdx2 As Integer = pobAirport.Latitude.IndexOf(".", intIdx)
+            Dim intIdx2 As Integer = pobAirport.Latitude.LastIndexOf(".")
             txtLatitude2.Text = pobAirport.Latitude.Substring(intIdx + 1, intIdx2 - (intIdx + 1)).Trim
             intIdx = pobAirport.Latitude.IndexOf("'", intIdx2)
             txtLatitude3.Text = pobAirport.Latitude.Substring(intIdx2 + 1, intIdx - (intIdx2 + 1)).Trim
             intIdx = pobAirport.Longitude.IndexOf("*")
             txtLongitude1.Text = pobAirport.Longitude.Substring(1, intIdx - 1)
-            intIdx2 = pobAirport.Longitude.IndexOf(".", intIdx)
+            intIdx2 = pobAirport.Longitude.LastIndexOf(".")
             txtLongitude2.Text = pobAirport.Longitude.Substring(intIdx + 1, intIdx2 - (intIdx + 1)).Trim
             intIdx = pobAirport.Longitude.IndexOf("'", intIdx2)
             txtLongitude3.Text = pobAirport.Longitude.Substring(intIdx2 + 1, intIdx - (intIdx2 + 1)).Trim

@@ -63,7 +63,9 @@ Public Class frmArrivalsDepartures
 			Next
 		End If
 
-		' Sorting compares item text, the long time string.
+		' Sorting compares the times that the items show, as their text need not sort in time order.
+		lvwArrDep.ListViewItemSorter = Comparer(Of ListViewItem).Create( _
+			Function(x, y) CDate(x.Text).CompareTo(CDate(y.Text)))
 		lvwArrDep.Sort()
 
 	End Sub

@@ -68,6 +68,7 @@ Partial Public Class frmFlightLeg
         If obFrm.ShowDialog = Windows.Forms.DialogResult.OK Then
 
             txtAirport.Text = obFrm.AirportItem.ICAOCode
+            Call Check()
 
         End If
 

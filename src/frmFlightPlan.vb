@@ -306,73 +306,82 @@ Public Class frmFlightPlan
         Dim lobSettings As RegistryKey = Registry.LocalMachine.OpenSubKey("SOFTWARE\Microsoft\Microsoft Games\Flight Simulator\8.0", False)
         Dim lszTrafficBGLFileName As String = Path.Combine(lobSettings.GetValue("EXE Path", ""), "SCENEDB\atc\scenery\traffic.bgl")
         Dim lszTrafficSIKFileName As String = Path.Combine(lobSettings.GetValue("EXE Path", ""), "SCENEDB\atc\scenery\traffic.sik")
+        lobSettings.Close()
 
         ' The backups must be made before the StreamWriter below truncates FlightPlans.txt,
         ' because these copies are what get restored afterwards.
         File.Copy(lszTrafficSourceFileName, lszTrafficTempFileName, True)
         File.Copy(lszTrafficBGLFileName, lszTrafficSIKFileName, True)
 
-        Dim lsrStreamWriter As New StreamWriter(lszTrafficSourceFileName, False)
-        ' This local shadows the form's pobFlightPlan, so the plan being edited is left untouched.
-        Dim pobFlightPlan As New clsFlightPlan()
+        Dim lsrStreamWriter As StreamWriter = Nothing
+        Dim lstrTrafficFile As StreamReader = Nothing
+        Try
+            lsrStreamWriter = New StreamWriter(lszTrafficSourceFileName, False)
+            ' This local shadows the form's pobFlightPlan, so the plan being edited is left untouched.
+            Dim pobFlightPlan As New clsFlightPlan()
 
-        Dim lobAircraft As clsAircraft = Nothing
-        For Each lobAircraft In pobTraffic.Aircrafts
-            If lobAircraft.Title.Replace("""", "") = cboAircraft.Text Then
-                Exit For
-            End If
-        Next
+            Dim lobAircraft As clsAircraft = Nothing
+            For Each lobAircraft In pobTraffic.Aircrafts
+                If lobAircraft.Title.Replace("""", "") = cboAircraft.Text Then
+                    Exit For
+                End If
+            Next
 
-        pobFlightPlan.AircraftID = lobAircraft.ID
-        pobFlightPlan.AircraftRegistration = txtRegistration.Text
-        pobFlightPlan.IFRVFR = cboIFRVFR.SelectedIndex
-        pobFlightPlan.RepeatPeriod = GetRepeatPeriod()
-        pobFlightPlan.TrafficPercent = updPercent.Value
-        pobFlightPlan.FlightLegs = Nothing
-        Dim I As Integer = 0
-        For I = 0 To lvwFlights.Items.Count - 1
-            If pobFlightPlan.FlightLegs Is Nothing Then
-                ReDim Preserve pobFlightPlan.FlightLegs(0)
-            Else
-                ReDim Preserve pobFlightPlan.FlightLegs(pobFlightPlan.FlightLegs.GetUpperBound(0) + 1)
-            End If
-            pobFlightPlan.FlightLegs(pobFlightPlan.FlightLegs.GetUpperBound(0)) = DirectCast(lvwFlights.Items(I).Tag, clsFlightPlanLeg)
-        Next
+            pobFlightPlan.AircraftID = lobAircraft.ID
+            pobFlightPlan.AircraftRegistration = txtRegistration.Text
+            pobFlightPlan.IFRVFR = cboIFRVFR.SelectedIndex
+            pobFlightPlan.RepeatPeriod = GetRepeatPeriod()
+            pobFlightPlan.TrafficPercent = updPercent.Value
+            pobFlightPlan.FlightLegs = Nothing
+            Dim I As Integer = 0
+            For I = 0 To lvwFlights.Items.Count - 1
+                If pobFlightPlan.FlightLegs Is Nothing Then
+                    ReDim Preserve pobFlightPlan.FlightLegs(0)
+                Else
+                    ReDim Preserve pobFlightPlan.FlightLegs(pobFlightPlan.FlightLegs.GetUpperBound(0) + 1)
+                End If
+                pobFlightPlan.FlightLegs(pobFlightPlan.FlightLegs.GetUpperBound(0)) = DirectCast(lvwFlights.Items(I).Tag, clsFlightPlanLeg)
+            Next
 
-        Dim lszFlightPlan As String = pobFlightPlan.AircraftID + "," + _
-                                    pobFlightPlan.AircraftRegistration + "," + _
-                                    pobFlightPlan.TrafficPercent.ToString() + "%," + _
-                                    pobFlightPlan.RepeatPeriod.ToString().Replace("Hr01", "1Hr").Replace("Hr02", "2Hr").Replace("Hr04", "4Hr").Replace("Hr06", "6Hr").Replace("Hr08", "8Hr").Replace("Hr12", "12Hr").Replace("Hr24", "24Hr") + "," + _
-                                    pobFlightPlan.IFRVFR.ToString()
-        Dim lobFlightPlanLeg As clsFlightPlanLeg = Nothing
-        For Each lobFlightPlanLeg In pobFlightPlan.FlightLegs
-            If pobFlightPlan.RepeatPeriod = clsFlightPlan.eRepeatPeriod.Week Then
-                lszFlightPlan += "," + CInt(lobFlightPlanLeg.DepartureDay).ToString() + "/" + lobFlightPlanLeg.DepartureTime.ToLongTimeString() + "," + CInt(lobFlightPlanLeg.ArrivalDay).ToString() + "/" + lobFlightPlanLeg.ArrivalTime.ToLongTimeString() + "," + lobFlightPlanLeg.Altitude.ToString() + "," + CType(IIf(lobFlightPlanLeg.AircraftCall = clsFlightPlanLeg.eAircraftCall.AircraftRegistration, "R", "F"), String) + "," + lobFlightPlanLeg.FlightNumber.ToString() + "," + lobFlightPlanLeg.DestinationAirport
-            Else
-                lszFlightPlan += "," + lobFlightPlanLeg.DepartureTime.ToLongTimeString() + "," + lobFlightPlanLeg.ArrivalTime.ToLongTimeString() + "," + lobFlightPlanLeg.Altitude.ToString() + "," + CType(IIf(lobFlightPlanLeg.AircraftCall = clsFlightPlanLeg.eAircraftCall.AircraftRegistration, "R", "F"), String) + "," + lobFlightPlanLeg.FlightNumber.ToString() + "," + lobFlightPlanLeg.DestinationAirport
-            End If
-        Next
-        lsrStreamWriter.WriteLine(lszFlightPlan)
+            Dim lszFlightPlan As String = pobFlightPlan.AircraftID + "," + _
+                                        pobFlightPlan.AircraftRegistration + "," + _
+                                        pobFlightPlan.TrafficPercent.ToString() + "%," + _
+                                        pobFlightPlan.RepeatPeriod.ToString().Replace("Hr01", "1Hr").Replace("Hr02", "2Hr").Replace("Hr04", "4Hr").Replace("Hr06", "6Hr").Replace("Hr08", "8Hr").Replace("Hr12", "12Hr").Replace("Hr24", "24Hr") + "," + _
+                                        pobFlightPlan.IFRVFR.ToString()
+            Dim lobFlightPlanLeg As clsFlightPlanLeg = Nothing
+            For Each lobFlightPlanLeg In pobFlightPlan.FlightLegs
+                If pobFlightPlan.RepeatPeriod = clsFlightPlan.eRepeatPeriod.Week Then
+                    lszFlightPlan += "," + CInt(lobFlightPlanLeg.DepartureDay).ToString() + "/" + lobFlightPlanLeg.DepartureTime.ToLongTimeString() + "," + CInt(lobFlightPlanLeg.ArrivalDay).ToString() + "/" + lobFlightPlanLeg.ArrivalTime.ToLongTimeString() + "," + lobFlightPlanLeg.Altitude.ToString() + "," + CType(IIf(lobFlightPlanLeg.AircraftCall = clsFlightPlanLeg.eAircraftCall.AircraftRegistration, "R", "F"), String) + "," + lobFlightPlanLeg.FlightNumber.ToString() + "," + lobFlightPlanLeg.DestinationAirport
+                Else
+                    lszFlightPlan += "," + lobFlightPlanLeg.DepartureTime.ToLongTimeString() + "," + lobFlightPlanLeg.ArrivalTime.ToLongTimeString() + "," + lobFlightPlanLeg.Altitude.ToString() + "," + CType(IIf(lobFlightPlanLeg.AircraftCall = clsFlightPlanLeg.eAircraftCall.AircraftRegistration, "R", "F"), String) + "," + lobFlightPlanLeg.FlightNumber.ToString() + "," + lobFlightPlanLeg.DestinationAirport
+                End If
+            Next
+            lsrStreamWriter.WriteLine(lszFlightPlan)
 
-        lsrStreamWriter.Close()
-        Shell(Path.Combine(Path.GetDirectoryName(Application.ExecutablePath), "TCompiler.exe") + " /np", AppWinStyle.MinimizedNoFocus, True)
-        Shell(Path.Combine(Path.GetDirectoryName(Application.ExecutablePath), "TDecompiler.exe") + " /np", AppWinStyle.MinimizedNoFocus, True)
+            lsrStreamWriter.Close()
+            Shell(Path.Combine(Path.GetDirectoryName(Application.ExecutablePath), "TCompiler.exe") + " /np", AppWinStyle.MinimizedNoFocus, True)
+            Shell(Path.Combine(Path.GetDirectoryName(Application.ExecutablePath), "TDecompiler.exe") + " /np", AppWinStyle.MinimizedNoFocus, True)
 
-        Dim lstrTrafficFile As New StreamReader(lszTrafficSourceFileName)
-        ' Only the first line is read back, matching the single line written above.
-        Dim lvarRowValues() As String = lstrTrafficFile.ReadLine().Split(",".ToCharArray)
-        Dim J As Integer = 0, K As Integer = 0
-        ' The first 5 fields are the plan header and each leg has 6 fields, so leg k's arrival is
-        ' at index 6 + 6k. With two legs the fields run 0..16 and arrivals are fields 6 and 12.
-        For J = 6 To lvarRowValues.GetUpperBound(0) Step 6
-            Dim lclsListItem As ListViewItem = lvwFlights.Items.Item(K)
-            lclsListItem.SubItems(1).Text = lvarRowValues(J)
-            K += 1
-        Next
-        lstrTrafficFile.Close()
-        ' Restores both files only after the arrival times have been read.
-        File.Copy(lszTrafficTempFileName, lszTrafficSourceFileName, True)
-        File.Copy(lszTrafficSIKFileName, lszTrafficBGLFileName, True)
+            lstrTrafficFile = New StreamReader(lszTrafficSourceFileName)
+            ' Only the first line is read back, matching the single line written above.
+            Dim lvarRowValues() As String = lstrTrafficFile.ReadLine().Split(",".ToCharArray)
+            Dim J As Integer = 0, K As Integer = 0
+            ' The first 5 fields are the plan header and each leg has 6 fields, so leg k's arrival is
+            ' at index 6 + 6k. With two legs the fields run 0..16 and arrivals are fields 6 and 12.
+            For J = 6 To lvarRowValues.GetUpperBound(0) Step 6
+                Dim lclsListItem As ListViewItem = lvwFlights.Items.Item(K)
+                lclsListItem.SubItems(1).Text = lvarRowValues(J)
+                K += 1
+            Next
+            lstrTrafficFile.Close()
+        Finally
+            If Not lsrStreamWriter Is Nothing Then lsrStreamWriter.Close()
+            If Not lstrTrafficFile Is Nothing Then lstrTrafficFile.Close()
+            ' Restores both files after the arrival times have been read, or when a tool or the
+            ' reading failed.
+            File.Copy(lszTrafficTempFileName, lszTrafficSourceFileName, True)
+            File.Copy(lszTrafficSIKFileName, lszTrafficBGLFileName, True)
+        End Try
     End Sub
 
     Private Sub lvwFlights_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lvwFlights.DoubleClick

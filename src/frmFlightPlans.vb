@@ -76,18 +76,23 @@ Public Class frmFlightPlans
                 ' -----------------------------------
                 If (bInclude) Then
                     Dim obAircraft As clsAircraft
+                    ' An aircraft that is not in the traffic shows its ID instead of a title.
+                    Dim sAircraft As String = obFlightPlan.AircraftID
                     ' --------------------------------
                     ' get aircraft from flight plan
                     ' --------------------------------
-                    For Each obAircraft In Me.pobTraffic.Aircrafts
-                        If obFlightPlan.AircraftID = obAircraft.ID Then
-                            Exit For
-                        End If
-                    Next
+                    If Not IsNothing(Me.pobTraffic.Aircrafts) Then
+                        For Each obAircraft In Me.pobTraffic.Aircrafts
+                            If obFlightPlan.AircraftID = obAircraft.ID Then
+                                sAircraft = obAircraft.Title.Replace("""", "")
+                                Exit For
+                            End If
+                        Next
+                    End If
                     ' --------------------------------
                     ' fill aircraft to view
                     ' --------------------------------
-                    lvwFlight = lvwFlights.Items.Add(obAircraft.Title.Replace("""", ""))
+                    lvwFlight = lvwFlights.Items.Add(sAircraft)
                     ' --------------------------------
                     ' fill registration
                     ' --------------------------------

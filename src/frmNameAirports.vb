@@ -16,6 +16,7 @@ Public Class frmNameAirports
         InitializeComponent()
 
         pobTraffic = obTraffic
+        Check()
 
         'Add any initialization after the InitializeComponent() call
     End Sub
@@ -74,6 +75,7 @@ Public Class frmNameAirports
             txtSource.Text = obDlg.AirportItem.ICAOCode
             Check()
         End If
+        obDlg.Dispose()
     End Sub
 
     Private Sub cmdDestination_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdDestination.Click
@@ -82,6 +84,7 @@ Public Class frmNameAirports
             txtDestination.Text = obDlg.AirportItem.ICAOCode
             Check()
         End If
+        obDlg.Dispose()
     End Sub
 
     Private Sub txtDestination_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtDestination.TextChanged

@@ -12,6 +12,12 @@ Public Class AirportTests
         Assert.Equal("KXYZ", airport.AirportName)
         airport.ICAOCode = "KBFI"
         Assert.Equal("Boeing Field", airport.ShortAirportName)
+
+        ' The last entry of a text that does not end in a line break.
+        airport = New clsAirport("KSEA,N47* 26.99',W122* 18.66',433", Icao.TrimEnd())
+        Assert.Equal("Seattle-Tacoma Intl, Seattle WA", airport.AirportName)
+        airport.ICAOCode = "KSEA"
+        Assert.Equal("Seattle-Tacoma Intl, Seattle WA", airport.AirportName)
     End Sub
 
     <Fact>

@@ -113,6 +113,17 @@ Public Class DatabaseTests
         Assert.True(editor.cmdSave.Enabled)
         Assert.Equal(bgl, File.ReadAllBytes(TrafficBgl()))
         Assert.Equal(plans, File.ReadAllBytes(Path.Combine(TestSimulator.ProgramFolder, "FlightPlans.txt")))
+
+        ' A tool that cannot be run still leaves both files as they were.
+        Dim decompiler As String = Path.Combine(TestSimulator.ProgramFolder, "TDecompiler.exe")
+        File.Move(decompiler, decompiler & ".away")
+        Try
+            Assert.ThrowsAny(Of Exception)(Sub() editor.FlightPlan = editor.FlightPlan)
+        Finally
+            File.Move(decompiler & ".away", decompiler)
+        End Try
+        Assert.Equal(bgl, File.ReadAllBytes(TrafficBgl()))
+        Assert.Equal(plans, File.ReadAllBytes(Path.Combine(TestSimulator.ProgramFolder, "FlightPlans.txt")))
         editor.Dispose()
     End Sub
 End Class

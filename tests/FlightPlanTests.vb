@@ -45,6 +45,8 @@ Public Class FlightPlanTests
     <Fact>
     Public Sub RemoveLegKeepsTheOrderAndLeavesNothingAtTheEnd()
         Dim plan As New clsFlightPlan(Hourly & ",11:00:00,11:30:00,350,F,103,KPDX")
+        plan.RemoveLeg(New clsFlightPlanLeg())
+        Assert.Equal("KPDX-KBFI-KSEA-KPDX", plan.FlightCruises)
         plan.RemoveLeg(plan.FlightLegs(1))
         Assert.Equal("KPDX-KBFI-KPDX", plan.FlightCruises)
         plan.RemoveLeg(plan.FlightLegs(0))

@@ -55,6 +55,8 @@ Public Class TrafficTests
             {"AC#1,N1,100%,24Hr,IFR,06:00:00,07:00:00,350,F,1,KSEA", "AC#1,N2,100%,24Hr,IFR,06:00:00,07:00:00,350,F,2,KSEA"})
         Dim second As clsFlightPlan = traffic.FlightPlans(1)
 
+        traffic.RemoveFlightPlan(New clsFlightPlan())
+        Assert.Equal(2, traffic.FlightPlans.Length)
         traffic.RemoveFlightPlan(traffic.FlightPlans(0))
         Assert.Same(second, Assert.Single(traffic.FlightPlans))
         traffic.RemoveFlightPlan(second)

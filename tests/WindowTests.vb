@@ -90,6 +90,12 @@ Public Class WindowTests
         Assert.Equal("Seattle-Tacoma Intl - Portland Intl - Seattle-Tacoma Intl", list.lvwFlights.Items(0).SubItems(3).Text)
         list.MenuItem12.PerformClick()
         Assert.StartsWith("KSEA(00:00-", list.lvwFlights.Items(0).SubItems(3).Text)
+        Assert.Equal("Dash 8-100", list.lvwFlights.Items(0).Text)
+
+        ' A plan whose aircraft is gone shows the aircraft's ID.
+        Traffic.RemoveAircraft(Array.Find(Traffic.Aircrafts, Function(a) a.ID = "AC#2"))
+        list.MenuItem10.PerformClick()
+        Assert.Equal("AC#2", list.lvwFlights.Items(0).Text)
         list.Dispose()
     End Sub
 
@@ -98,12 +104,15 @@ Public Class WindowTests
         Dim list As New frmFlightPlans(Traffic, Array.Find(Traffic.Airports, Function(a) a.ICAOCode = "KSEA"))
         list.Show()
         list.lvwFlights.Items(0).Selected = True
+        Dim nameAtFirst As Boolean = True
         TestSimulator.WhenShown(Of frmNameAirports)(Sub(dialog)
+                                                       nameAtFirst = dialog.cmdName.Enabled
                                                        dialog.txtSource.Text = "KSFO"
                                                        dialog.txtDestination.Text = "KLAX"
                                                        dialog.cmdName.PerformClick()
                                                    End Sub)
         list.MenuItem14.PerformClick()
+        Assert.False(nameAtFirst)
         Assert.Equal("KSEA-KLAX-KSEA", Traffic.FlightPlans(0).FlightCruises)
         Assert.Equal("KSFO-KLAX-KSEA-KSFO", Traffic.FlightPlans(2).FlightCruises)
 
@@ -116,21 +125,69 @@ Public Class WindowTests
 
     <Fact>
     Public Sub ArrivalsAndDeparturesRepeatThroughTheDay()
-        Dim times As New frmArrivalsDepartures(Traffic, Array.Find(Traffic.Airports, Function(a) a.ICAOCode = "KPDX"))
-        Assert.Equal({LongTime("01:27") & " Arrival KSEA", LongTime("05:00") & " Departure KSEA", _
-                      LongTime("13:27") & " Arrival KSEA", LongTime("17:00") & " Departure KSEA"}, _
-                     times.lvwArrDep.Items.Cast(Of ListViewItem).Select(Function(item) item.Text & " " & _
-                         item.SubItems(1).Text & " " & item.SubItems(3).Text).ToArray())
-        times.Dispose()
+        ' In a culture that writes 1:27:00 PM, the times sort by time and not by their text.
+        Dim culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-US")
+        Try
+            Dim times As New frmArrivalsDepartures(Traffic, Array.Find(Traffic.Airports, Function(a) a.ICAOCode = "KPDX"))
+            times.Show()
+            Assert.Equal({"1:27:00 AM Arrival KSEA", "5:00:00 AM Departure KSEA", _
+                          "1:27:00 PM Arrival KSEA", "5:00:00 PM Departure KSEA"}, _
+                         times.lvwArrDep.Items.Cast(Of ListViewItem).Select(Function(item) item.Text & " " & _
+                             item.SubItems(1).Text & " " & item.SubItems(3).Text).ToArray())
+            times.Dispose()
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = culture
+        End Try
     End Sub
 
     <Fact>
-    Public Sub AnEmptyFlightPlanListOpens()
+    Public Sub ALegCanBeSavedOnceItsAirportIsPicked()
+        Dim leg As New frmFlightLeg(Traffic, clsFlightPlan.eRepeatPeriod.Hr24)
+        leg.Show()
+        leg.txtDeparture.Text = "09:00:00"
+        Assert.False(leg.cmdSave.Enabled)
+        TestSimulator.WhenShown(Of frmSelectAirPort)(Sub(picker)
+                                                        picker.lvwAirports.Items(0).Focused = True
+                                                        picker.lvwAirports.Items(0).Selected = True
+                                                        picker.cmdOK.PerformClick()
+                                                    End Sub)
+        leg.cmdSelectAirport.PerformClick()
+        Assert.Equal("KBFI", leg.txtAirport.Text)
+        Assert.True(leg.cmdSave.Enabled)
+        leg.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub EmptyListsOpen()
+        ' Mono hands a failure in a window's Load to Application.ThreadException, and shows the
+        ' window all the same.
+        Dim failures As New List(Of Exception)
+        Dim failed As Threading.ThreadExceptionEventHandler = Sub(sender, e) failures.Add(e.Exception)
+        AddHandler Application.ThreadException, failed
+        Dim kpdx As clsAirport = Array.Find(Traffic.Airports, Function(a) a.ICAOCode = "KPDX")
+        Traffic.Aircrafts = Nothing
+        Dim plans As New frmFlightPlans(Traffic, kpdx)
+        plans.Show()
+        Assert.Equal("AC#2", Assert.Single(plans.lvwFlights.Items.Cast(Of ListViewItem)).Text)
+        plans.Dispose()
+        Dim aircrafts As New frmAircrafts(Traffic)
+        aircrafts.Show()
+        Assert.Equal(0, aircrafts.lvwAircrafts.Items.Count)
+        aircrafts.Dispose()
+
         Traffic.FlightPlans = Nothing
-        Dim list As New frmFlightPlans(Traffic, Traffic.Airports(0))
-        list.Show()
-        Assert.Equal(0, list.lvwFlights.Items.Count)
-        list.Dispose()
+        plans = New frmFlightPlans(Traffic, kpdx)
+        plans.Show()
+        Assert.Equal(0, plans.lvwFlights.Items.Count)
+        plans.Dispose()
+        Traffic.Airports = Nothing
+        Dim airports As New frmAirports(Traffic)
+        airports.Show()
+        Assert.Equal(0, airports.lvwAirports.Items.Count)
+        airports.Dispose()
+        RemoveHandler Application.ThreadException, failed
+        Assert.Empty(failures)
     End Sub
 
     <Fact>
