@@ -174,28 +174,28 @@ Public Class frmMain
 
             ptfChanged = True
 
-            Using pobReader As New System.IO.StreamReader(OpenFileDialog1.FileName)
-                Dim pstLine As String = pobReader.ReadLine
-                Dim pintCounter As Integer = 0
+            Dim pobReader As New System.IO.StreamReader(OpenFileDialog1.FileName)
+            Dim pstLine As String = pobReader.ReadLine
+            Dim pintCounter As Integer = 0
 
-                ' Each line of the file becomes one new flight plan appended at the end; existing
-                ' entries are kept and duplicates are not checked. An empty file adds nothing but
-                ' still marks the data as changed.
-                While Not IsNothing(pstLine)
+            ' Each line of the file becomes one new flight plan appended at the end; existing
+            ' entries are kept and duplicates are not checked. An empty file adds nothing but
+            ' still marks the data as changed.
+            While Not IsNothing(pstLine)
 
-                    ' The array is Nothing until its first element, so it is created with one slot,
-                    ' index 0.
-                    If pobTraffic.FlightPlans Is Nothing Then
-                        ReDim Preserve pobTraffic.FlightPlans(0)
-                    Else
-                        ReDim Preserve pobTraffic.FlightPlans(pobTraffic.FlightPlans.GetUpperBound(0) + 1)
-                    End If
-                    pobTraffic.FlightPlans(pobTraffic.FlightPlans.GetUpperBound(0)) = New clsFlightPlan(pstLine)
+                ' The array is Nothing until its first element, so it is created with one slot,
+                ' index 0.
+                If pobTraffic.FlightPlans Is Nothing Then
+                    ReDim Preserve pobTraffic.FlightPlans(0)
+                Else
+                    ReDim Preserve pobTraffic.FlightPlans(pobTraffic.FlightPlans.GetUpperBound(0) + 1)
+                End If
+                pobTraffic.FlightPlans(pobTraffic.FlightPlans.GetUpperBound(0)) = New clsFlightPlan(pstLine)
 
-                    pintCounter += 1
-                    pstLine = pobReader.ReadLine
-                End While
-            End Using
+                pintCounter += 1
+                pstLine = pobReader.ReadLine
+            End While
+            pobReader.Close()
 
         End If
 
@@ -213,26 +213,26 @@ Public Class frmMain
 
             ptfChanged = True
 
-            Using pobReader As New System.IO.StreamReader(OpenFileDialog1.FileName)
-                Dim pstLine As String = pobReader.ReadLine
-                Dim pintCounter As Integer = 0
-                Dim pintIndex As Integer = 0
+            Dim pobReader As New System.IO.StreamReader(OpenFileDialog1.FileName)
+            Dim pstLine As String = pobReader.ReadLine
+            Dim pintCounter As Integer = 0
+            Dim pintIndex As Integer = 0
 
-                While Not IsNothing(pstLine)
+            While Not IsNothing(pstLine)
 
-                    ' Same append-one-per-line scheme as the flight plan import.
-                    If pobTraffic.Airports Is Nothing Then
-                        ReDim Preserve pobTraffic.Airports(0)
-                    Else
-                        ReDim Preserve pobTraffic.Airports(pobTraffic.Airports.GetUpperBound(0) + 1)
-                    End If
-                    pobTraffic.Airports(pobTraffic.Airports.GetUpperBound(0)) = _
-                            New clsAirport(pstLine, pobTraffic.ICAOFileText, pintIndex)
+                ' Same append-one-per-line scheme as the flight plan import.
+                If pobTraffic.Airports Is Nothing Then
+                    ReDim Preserve pobTraffic.Airports(0)
+                Else
+                    ReDim Preserve pobTraffic.Airports(pobTraffic.Airports.GetUpperBound(0) + 1)
+                End If
+                pobTraffic.Airports(pobTraffic.Airports.GetUpperBound(0)) = _
+                        New clsAirport(pstLine, pobTraffic.ICAOFileText, pintIndex)
 
-                    pintCounter += 1
-                    pstLine = pobReader.ReadLine
-                End While
-            End Using
+                pintCounter += 1
+                pstLine = pobReader.ReadLine
+            End While
+            pobReader.Close()
 
         End If
 
@@ -249,25 +249,25 @@ Public Class frmMain
 
             ptfChanged = True
 
-            Using pobReader As New System.IO.StreamReader(OpenFileDialog1.FileName)
-                Dim pstLine As String = pobReader.ReadLine
-                Dim pintCounter As Integer = 0
+            Dim pobReader As New System.IO.StreamReader(OpenFileDialog1.FileName)
+            Dim pstLine As String = pobReader.ReadLine
+            Dim pintCounter As Integer = 0
 
 
-                While Not IsNothing(pstLine)
+            While Not IsNothing(pstLine)
 
-                    ' Same append-one-per-line scheme as the flight plan import.
-                    If pobTraffic.Aircrafts Is Nothing Then
-                        ReDim Preserve pobTraffic.Aircrafts(0)
-                    Else
-                        ReDim Preserve pobTraffic.Aircrafts(pobTraffic.Aircrafts.GetUpperBound(0) + 1)
-                    End If
-                    pobTraffic.Aircrafts(pobTraffic.Aircrafts.GetUpperBound(0)) = New clsAircraft(pstLine)
+                ' Same append-one-per-line scheme as the flight plan import.
+                If pobTraffic.Aircrafts Is Nothing Then
+                    ReDim Preserve pobTraffic.Aircrafts(0)
+                Else
+                    ReDim Preserve pobTraffic.Aircrafts(pobTraffic.Aircrafts.GetUpperBound(0) + 1)
+                End If
+                pobTraffic.Aircrafts(pobTraffic.Aircrafts.GetUpperBound(0)) = New clsAircraft(pstLine)
 
-                    pstLine = pobReader.ReadLine
-                End While
-                pintCounter += 1
-            End Using
+                pstLine = pobReader.ReadLine
+            End While
+            pintCounter += 1
+            pobReader.Close()
 
         End If
 
