@@ -108,10 +108,9 @@ Public Class clsFlightPlan
                 Me.penIFRVFR = eIFRVFR.VFR
         End Select
         inPos = 0
-        Dim inUBound As Integer = txaValues.GetUpperBound(0)
         ' Legs start at field 5, one every six fields, e.g. 17 fields give legs at 5 and 11. A
         ' final group with fewer than six fields throws IndexOutOfRangeException.
-        For inPos = 5 To inUBound Step 6
+        For inPos = 5 To txaValues.GetUpperBound(0) Step 6
             ' The array stays Nothing until the first leg, then grows by one slot per leg.
             If pcoLegs Is Nothing Then
                 ReDim Preserve pcoLegs(0)
@@ -241,9 +240,8 @@ Public Class clsFlightPlan
                     Next
                     ' The cycle ends at period minus one hour, 59 minutes, unpadded, e.g. Hr24
                     ' gives "23:59" and Hr02 gives "1:59".
-                    Dim inModulus As Integer = CInt(Me.penRepeatPeriod)
                     txTimeOfStops = fltLeg.DestinationAirport & "(00:00-" & _
-                        txTimeOfStops & CStr(inModulus - 1) & ":59)"
+                        txTimeOfStops & CStr(CInt(Me.penRepeatPeriod) - 1) & ":59)"
                 End If
             End If
             Return txTimeOfStops

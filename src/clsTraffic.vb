@@ -162,18 +162,16 @@ Public Class clsTraffic
         Dim txLine As String
         Dim lnCount As Integer
         Dim oMsg As New MiveVia.Dialogs.SimpleMessageDialog("", "Loading Database to Memory ...")
-        Dim txAirport As String = ""
-        Dim coAircraftReg As Microsoft.Win32.RegistryKey
-        Dim lnAirportCounter As Integer = 0
+        Dim coSettings As Microsoft.Win32.RegistryKey
+        Dim lnICAOPos As Integer = 0
 
 
         ' -------- Load the ICAO to Airport location file
-        coAircraftReg = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("SOFTWARE\Microsoft\Microsoft Games\Flight Simulator\8.0", False)
-        If Not coAircraftReg Is Nothing Then
-            If IO.File.Exists(IO.Path.Combine(CStr(coAircraftReg.GetValue("EXE Path", "")), "WEATHER\icao name.cfg")) Then
-                rdFile = New IO.StreamReader(IO.Path.Combine(CStr(coAircraftReg.GetValue("EXE Path", "")), "WEATHER\icao name.cfg"))
-                txAirport = rdFile.ReadToEnd
-                ptxICAOFile = txAirport
+        coSettings = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("SOFTWARE\Microsoft\Microsoft Games\Flight Simulator\8.0", False)
+        If Not coSettings Is Nothing Then
+            If IO.File.Exists(IO.Path.Combine(CStr(coSettings.GetValue("EXE Path", "")), "WEATHER\icao name.cfg")) Then
+                rdFile = New IO.StreamReader(IO.Path.Combine(CStr(coSettings.GetValue("EXE Path", "")), "WEATHER\icao name.cfg"))
+                ptxICAOFile = rdFile.ReadToEnd
                 rdFile.Close()
             End If
         End If
@@ -207,7 +205,7 @@ Public Class clsTraffic
                 Else
                     ReDim Preserve pcoAirports(pcoAirports.GetUpperBound(0) + 1)
                 End If
-                pcoAirports(pcoAirports.GetUpperBound(0)) = New clsAirport(txLine, txAirport, lnAirportCounter)
+                pcoAirports(pcoAirports.GetUpperBound(0)) = New clsAirport(txLine, ptxICAOFile, lnICAOPos)
 
                 ' -------- Increment global counter
                 lnCount += 1
