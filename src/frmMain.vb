@@ -176,7 +176,6 @@ Public Class frmMain
 
             Dim pobReader As New System.IO.StreamReader(OpenFileDialog1.FileName)
             Dim pstLine As String = pobReader.ReadLine
-            Dim pintCounter As Integer = 0
 
             ' Each line of the file becomes one new flight plan appended at the end; existing
             ' entries are kept and duplicates are not checked. An empty file adds nothing but
@@ -192,7 +191,6 @@ Public Class frmMain
                 End If
                 pobTraffic.FlightPlans(pobTraffic.FlightPlans.GetUpperBound(0)) = New clsFlightPlan(pstLine)
 
-                pintCounter += 1
                 pstLine = pobReader.ReadLine
             End While
             pobReader.Close()
@@ -215,7 +213,6 @@ Public Class frmMain
 
             Dim pobReader As New System.IO.StreamReader(OpenFileDialog1.FileName)
             Dim pstLine As String = pobReader.ReadLine
-            Dim pintCounter As Integer = 0
             Dim pintIndex As Integer = 0
 
             While Not IsNothing(pstLine)
@@ -229,7 +226,6 @@ Public Class frmMain
                 pobTraffic.Airports(pobTraffic.Airports.GetUpperBound(0)) = _
                         New clsAirport(pstLine, pobTraffic.ICAOFileText, pintIndex)
 
-                pintCounter += 1
                 pstLine = pobReader.ReadLine
             End While
             pobReader.Close()
@@ -251,7 +247,6 @@ Public Class frmMain
 
             Dim pobReader As New System.IO.StreamReader(OpenFileDialog1.FileName)
             Dim pstLine As String = pobReader.ReadLine
-            Dim pintCounter As Integer = 0
 
 
             While Not IsNothing(pstLine)
@@ -266,7 +261,6 @@ Public Class frmMain
 
                 pstLine = pobReader.ReadLine
             End While
-            pintCounter += 1
             pobReader.Close()
 
         End If
@@ -289,8 +283,8 @@ Public Class frmMain
     End Sub
 
     Private Sub MenuItem17_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem17.Click
-        Dim major() As String = Application.ProductVersion.Split(".".ToCharArray())
-        Shell("explorer ""http://updates.example/fs/fsupdate.php?major=" + major(0) + "&minor=" + major(1) + """", AppWinStyle.NormalNoFocus, False)
+        Dim pstVersion() As String = Application.ProductVersion.Split(".".ToCharArray())
+        Shell("explorer ""http://updates.example/fs/fsupdate.php?major=" + pstVersion(0) + "&minor=" + pstVersion(1) + """", AppWinStyle.NormalNoFocus, False)
     End Sub
 
 #End Region
