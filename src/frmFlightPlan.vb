@@ -314,11 +314,11 @@ Public Class frmFlightPlan
         File.Copy(lszTrafficBGLFileName, lszTrafficSIKFileName, True)
 
         Dim lsrStreamWriter As StreamWriter = Nothing
-        Dim lstrTrafficFile As StreamReader = Nothing
+        Dim lsrStreamReader As StreamReader = Nothing
         Try
             lsrStreamWriter = New StreamWriter(lszTrafficSourceFileName, False)
-            ' This local shadows the form's pobFlightPlan, so the plan being edited is left untouched.
-            Dim pobFlightPlan As New clsFlightPlan()
+            ' A plan of its own, so the plan being edited is left untouched.
+            Dim lobFlightPlan As New clsFlightPlan()
 
             Dim lobAircraft As clsAircraft = Nothing
             For Each lobAircraft In pobTraffic.Aircrafts
@@ -327,30 +327,30 @@ Public Class frmFlightPlan
                 End If
             Next
 
-            pobFlightPlan.AircraftID = lobAircraft.ID
-            pobFlightPlan.AircraftRegistration = txtRegistration.Text
-            pobFlightPlan.IFRVFR = cboIFRVFR.SelectedIndex
-            pobFlightPlan.RepeatPeriod = GetRepeatPeriod()
-            pobFlightPlan.TrafficPercent = updPercent.Value
-            pobFlightPlan.FlightLegs = Nothing
+            lobFlightPlan.AircraftID = lobAircraft.ID
+            lobFlightPlan.AircraftRegistration = txtRegistration.Text
+            lobFlightPlan.IFRVFR = cboIFRVFR.SelectedIndex
+            lobFlightPlan.RepeatPeriod = GetRepeatPeriod()
+            lobFlightPlan.TrafficPercent = updPercent.Value
+            lobFlightPlan.FlightLegs = Nothing
             Dim I As Integer = 0
             For I = 0 To lvwFlights.Items.Count - 1
-                If pobFlightPlan.FlightLegs Is Nothing Then
-                    ReDim Preserve pobFlightPlan.FlightLegs(0)
+                If lobFlightPlan.FlightLegs Is Nothing Then
+                    ReDim Preserve lobFlightPlan.FlightLegs(0)
                 Else
-                    ReDim Preserve pobFlightPlan.FlightLegs(pobFlightPlan.FlightLegs.GetUpperBound(0) + 1)
+                    ReDim Preserve lobFlightPlan.FlightLegs(lobFlightPlan.FlightLegs.GetUpperBound(0) + 1)
                 End If
-                pobFlightPlan.FlightLegs(pobFlightPlan.FlightLegs.GetUpperBound(0)) = DirectCast(lvwFlights.Items(I).Tag, clsFlightPlanLeg)
+                lobFlightPlan.FlightLegs(lobFlightPlan.FlightLegs.GetUpperBound(0)) = DirectCast(lvwFlights.Items(I).Tag, clsFlightPlanLeg)
             Next
 
-            Dim lszFlightPlan As String = pobFlightPlan.AircraftID + "," + _
-                                        pobFlightPlan.AircraftRegistration + "," + _
-                                        pobFlightPlan.TrafficPercent.ToString() + "%," + _
-                                        pobFlightPlan.RepeatPeriod.ToString().Replace("Hr01", "1Hr").Replace("Hr02", "2Hr").Replace("Hr04", "4Hr").Replace("Hr06", "6Hr").Replace("Hr08", "8Hr").Replace("Hr12", "12Hr").Replace("Hr24", "24Hr") + "," + _
-                                        pobFlightPlan.IFRVFR.ToString()
+            Dim lszFlightPlan As String = lobFlightPlan.AircraftID + "," + _
+                                        lobFlightPlan.AircraftRegistration + "," + _
+                                        lobFlightPlan.TrafficPercent.ToString() + "%," + _
+                                        lobFlightPlan.RepeatPeriod.ToString().Replace("Hr01", "1Hr").Replace("Hr02", "2Hr").Replace("Hr04", "4Hr").Replace("Hr06", "6Hr").Replace("Hr08", "8Hr").Replace("Hr12", "12Hr").Replace("Hr24", "24Hr") + "," + _
+                                        lobFlightPlan.IFRVFR.ToString()
             Dim lobFlightPlanLeg As clsFlightPlanLeg = Nothing
-            For Each lobFlightPlanLeg In pobFlightPlan.FlightLegs
-                If pobFlightPlan.RepeatPeriod = clsFlightPlan.eRepeatPeriod.Week Then
+            For Each lobFlightPlanLeg In lobFlightPlan.FlightLegs
+                If lobFlightPlan.RepeatPeriod = clsFlightPlan.eRepeatPeriod.Week Then
                     lszFlightPlan += "," + CInt(lobFlightPlanLeg.DepartureDay).ToString() + "/" + lobFlightPlanLeg.DepartureTime.ToLongTimeString() + "," + CInt(lobFlightPlanLeg.ArrivalDay).ToString() + "/" + lobFlightPlanLeg.ArrivalTime.ToLongTimeString() + "," + lobFlightPlanLeg.Altitude.ToString() + "," + CType(IIf(lobFlightPlanLeg.AircraftCall = clsFlightPlanLeg.eAircraftCall.AircraftRegistration, "R", "F"), String) + "," + lobFlightPlanLeg.FlightNumber.ToString() + "," + lobFlightPlanLeg.DestinationAirport
                 Else
                     lszFlightPlan += "," + lobFlightPlanLeg.DepartureTime.ToLongTimeString() + "," + lobFlightPlanLeg.ArrivalTime.ToLongTimeString() + "," + lobFlightPlanLeg.Altitude.ToString() + "," + CType(IIf(lobFlightPlanLeg.AircraftCall = clsFlightPlanLeg.eAircraftCall.AircraftRegistration, "R", "F"), String) + "," + lobFlightPlanLeg.FlightNumber.ToString() + "," + lobFlightPlanLeg.DestinationAirport
@@ -362,9 +362,9 @@ Public Class frmFlightPlan
             Shell(Path.Combine(Path.GetDirectoryName(Application.ExecutablePath), "TCompiler.exe") + " /np", AppWinStyle.MinimizedNoFocus, True)
             Shell(Path.Combine(Path.GetDirectoryName(Application.ExecutablePath), "TDecompiler.exe") + " /np", AppWinStyle.MinimizedNoFocus, True)
 
-            lstrTrafficFile = New StreamReader(lszTrafficSourceFileName)
+            lsrStreamReader = New StreamReader(lszTrafficSourceFileName)
             ' Only the first line is read back, matching the single line written above.
-            Dim lvarRowValues() As String = lstrTrafficFile.ReadLine().Split(",".ToCharArray)
+            Dim lvarRowValues() As String = lsrStreamReader.ReadLine().Split(",".ToCharArray)
             Dim J As Integer = 0, K As Integer = 0
             ' The first 5 fields are the plan header and each leg has 6 fields, so leg k's arrival is
             ' at index 6 + 6k. With two legs the fields run 0..16 and arrivals are fields 6 and 12.
@@ -373,10 +373,10 @@ Public Class frmFlightPlan
                 lclsListItem.SubItems(1).Text = lvarRowValues(J)
                 K += 1
             Next
-            lstrTrafficFile.Close()
+            lsrStreamReader.Close()
         Finally
             If Not lsrStreamWriter Is Nothing Then lsrStreamWriter.Close()
-            If Not lstrTrafficFile Is Nothing Then lstrTrafficFile.Close()
+            If Not lsrStreamReader Is Nothing Then lsrStreamReader.Close()
             ' Restores both files after the arrival times have been read, or when a tool or the
             ' reading failed.
             File.Copy(lszTrafficTempFileName, lszTrafficSourceFileName, True)
