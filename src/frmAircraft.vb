@@ -11,7 +11,7 @@ Public Class frmAircraft
 
     Private pobAircraft As clsAircraft = Nothing
 
-    Private Sub frmAirport_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmAircraft_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Change(sender, e)
     End Sub
 

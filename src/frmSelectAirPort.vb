@@ -21,19 +21,17 @@ Public Class frmSelectAirPort
     End Property
 #End Region
 #Region "Form Event Handlers"
-    Private Sub frmAirports_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmSelectAirPort_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim lvw As System.Windows.Forms.ListViewItem
         Dim loApt As clsAirport
         Dim lnCount As Integer
-        Dim laAirps() As clsAirport
         Dim obProgress As New Dialogs.SimpleProgressDialog("Loading Airports in Memory to Table...", "Loading Airports to Table ...")
         loApt = Nothing
         lnCount = 0
         lvwAirports.Items.Clear()
-        laAirps = pobTraffic.Airports
 
-        If Not IsNothing(laAirps) Then
-            For Each loApt In laAirps
+        If Not IsNothing(pobTraffic.Airports) Then
+            For Each loApt In pobTraffic.Airports
                 lnCount = lnCount + 1
                 ' Division here is floating-point, e.g. row 50 of 200 gives 25. The loop is skipped
                 ' when there are no airports, so there is no division by zero.
