@@ -79,11 +79,11 @@ Public Class frmAirport
         cmdSave.Enabled = blnSave
         'Airportname anzeigen
         If sender Is txtICAO Then
-            ' This local shadows the field, so typing a code only looks up the name and never
-            ' alters the airport being edited.
-            Dim pobAirport As New clsAirport(ptxICAOFile)
-            pobAirport.ICAOCode = txtICAO.Text
-            txtAirport.Text = pobAirport.AirportName
+            ' An airport of its own, so typing a code only looks up the name and never alters the
+            ' airport being edited.
+            Dim obAirport As New clsAirport(ptxICAOFile)
+            obAirport.ICAOCode = txtICAO.Text
+            txtAirport.Text = obAirport.AirportName
         End If
     End Sub
 
