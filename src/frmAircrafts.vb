@@ -77,7 +77,7 @@ Public Class frmAircrafts
         If frmAdd.ShowDialog = Windows.Forms.DialogResult.OK Then
 
 
-            Dim l As Integer = 1
+            Dim lNumber As Integer = 1
 
             If Me.pobTraffic.Aircrafts Is Nothing Then
 
@@ -93,14 +93,14 @@ Public Class frmAircrafts
                     lFound = False
                     Dim index As Integer = 0
                     For index = Me.pobTraffic.Aircrafts.GetLowerBound(0) To Me.pobTraffic.Aircrafts.GetUpperBound(0)
-                        If Me.pobTraffic.Aircrafts(index).ID = "AC#" & l Then
+                        If Me.pobTraffic.Aircrafts(index).ID = "AC#" & lNumber Then
                             lFound = True
                             Exit For
                         End If
                     Next
 
                     If lFound Then
-                        l = l + 1
+                        lNumber = lNumber + 1
                     End If
                 End While
 
@@ -111,7 +111,7 @@ Public Class frmAircrafts
             End If
 
             ' Any ID set in the dialog is overwritten here.
-            frmAdd.Aircraft.ID = "AC#" & l
+            frmAdd.Aircraft.ID = "AC#" & lNumber
 
             Me.pobTraffic.Aircrafts(Me.pobTraffic.Aircrafts.GetUpperBound(0)) = frmAdd.Aircraft
             Me.frmAircrafts_Load(sender, e)
@@ -148,11 +148,11 @@ Public Class frmAircrafts
             Dim pobTextStream As New StreamWriter(Me.SaveFileDialog1.FileName)
             For Each pobItem In Me.lvwAircrafts.SelectedItems
 
-                Dim file As clsAircraft = CType(pobItem.Tag, clsAircraft)
+                Dim pobAircraft As clsAircraft = CType(pobItem.Tag, clsAircraft)
 
                 ' Fields are written without quoting, and the title keeps the quotes the list
                 ' removes.
-                pobTextStream.WriteLine(file.ID & "," & file.Speed.ToString & "," & file.Title)
+                pobTextStream.WriteLine(pobAircraft.ID & "," & pobAircraft.Speed.ToString & "," & pobAircraft.Title)
             Next
             pobTextStream.Close()
 
