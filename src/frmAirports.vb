@@ -92,15 +92,11 @@ Public Class frmAirports
 
         objAirportDialog.ICAOFileText = pobTraffic.ICAOFileText
         If objAirportDialog.ShowDialog() = Windows.Forms.DialogResult.OK Then
-            If pobTraffic.Airports Is Nothing = True Then
-                With pobTraffic
-                    ' With no airports yet, this creates a one-element array.
-                    ReDim Preserve .Airports(0)
-                End With
+            If pobTraffic.Airports Is Nothing Then
+                ' With no airports yet, this creates a one-element array.
+                ReDim Preserve pobTraffic.Airports(0)
             Else
-                With pobTraffic
-                    ReDim Preserve .Airports(pobTraffic.Airports.GetUpperBound(dimension:=0) + 1)
-                End With
+                ReDim Preserve pobTraffic.Airports(pobTraffic.Airports.GetUpperBound(0) + 1)
             End If
             ' The new airport goes into the slot just added at the end.
             pobTraffic.Airports(pobTraffic.Airports.GetUpperBound(0)) = objAirportDialog.Airport
@@ -109,7 +105,7 @@ Public Class frmAirports
     End Sub
 
     Private Sub cmdEdit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdEdit.Click
-        If lvwAirports.FocusedItem Is Nothing = True Then
+        If lvwAirports.FocusedItem Is Nothing Then
             MsgBox("Please select first an Airport!", MsgBoxStyle.Exclamation)
         Else
             Dim objAirportDialog As New frmAirport()
