@@ -275,21 +275,21 @@ Public Class frmFlightPlans
     Private Sub MenuItem14_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem14.Click
         Dim frmNameAirports As frmNameAirports = New frmNameAirports(Me.pobTraffic)
         If (frmNameAirports.ShowDialog() = DialogResult.OK) Then
-            Dim obFlightPlan_A As clsFlightPlan = Nothing
-            Dim obFlightPlan_B As clsFlightPlan = Nothing
+            Dim obFlightPlan As clsFlightPlan = Nothing
+            Dim obSelectedPlan As clsFlightPlan = Nothing
             Dim obFlightPlanLeg As clsFlightPlanLeg = Nothing
 
             Dim lFlight As Integer = 0
             For lFlight = 0 To Me.lvwFlights.SelectedItems.Count - 1
-                obFlightPlan_B = CType(Me.lvwFlights.SelectedItems(lFlight).Tag, clsFlightPlan)
-                obFlightPlan_A = Nothing
+                obSelectedPlan = CType(Me.lvwFlights.SelectedItems(lFlight).Tag, clsFlightPlan)
+                obFlightPlan = Nothing
                 obFlightPlanLeg = Nothing
 
                 ' The selected plan is found by object identity in the traffic list. Only legs
                 ' whose destination equals Source are renamed.
-                For Each obFlightPlan_A In Me.pobTraffic.FlightPlans
-                    If obFlightPlan_A Is obFlightPlan_B Then
-                        For Each obFlightPlanLeg In obFlightPlan_A.FlightLegs
+                For Each obFlightPlan In Me.pobTraffic.FlightPlans
+                    If obFlightPlan Is obSelectedPlan Then
+                        For Each obFlightPlanLeg In obFlightPlan.FlightLegs
                             If obFlightPlanLeg.DestinationAirport = frmNameAirports.Source Then
                                 obFlightPlanLeg.DestinationAirport = frmNameAirports.Destination
                             End If
