@@ -74,11 +74,11 @@ Public Class clsFlightPlanLeg
     End Sub
 
     ''' <summary>
-    ''' Times are "day/hh:mm" or "hh:mm". txCruises holds the cruise altitude. txFORR is "F" for a
+    ''' Times are "day/hh:mm" or "hh:mm". txAltitude holds the cruise altitude. txFORR is "F" for a
     ''' call by airline name and flight number, or "R" for a call by registration.
     ''' </summary>
     Public Sub New(ByRef txDepartureTime As String, _
-        ByRef txArrivalTime As String, ByRef txCruises As String, _
+        ByRef txArrivalTime As String, ByRef txAltitude As String, _
         ByRef txFORR As String, ByRef txFlighNumber As String, _
         ByRef txDestinationAirport As String)
         MyBase.New()
@@ -105,7 +105,7 @@ Public Class clsFlightPlanLeg
             Me.ptiArrivalTime = TimeValue(txaValues(0))
             Me.penArrivalDay = eWeekDay.None
         End If
-        Me.pinAltitude = CInt(txCruises)
+        Me.pinAltitude = CInt(txAltitude)
         ' Matched with case. Any other value keeps the default call by registration.
         Select Case txFORR
             Case "F"
